@@ -1,0 +1,46 @@
+Imports CopiaSeguridad
+
+Public Class RestaurarTests
+    Sub New()
+        Preparar(Nothing, "")
+    End Sub
+
+    Private Function Abrir(ByVal baseDeDatos As String) As frmPrincipal
+        Dim formulario As New frmPrincipal(New System.Data.OleDb.OleDbConnection("DATA SOURCE=" & baseDeDatos), "D1", "P1", "640")
+        formulario.Show()
+        Return formulario
+    End Function
+
+    <Fact>
+    Public Sub Aceptar_con_otra_base_pide_extraer_el_zip_y_vuelve()
+        Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+            Dim vistos As List(Of String) = Responder(formulario)
+            formulario.bt_restaurarcopia.PerformClick()
+            Assert.False(formulario.panel_copia.Visible Or formulario.bt_salir.Visible)
+            Assert.True(formulario.Panel_restaurar.Visible)
+            formulario.bt_aceptar.PerformClick()
+            Assert.Equal({"ATENCION"}, vistos)
+            Assert.True(formulario.panel_copia.Visible And formulario.bt_salir.Visible)
+            Assert.False(formulario.Panel_restaurar.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Cancelar_vuelve_al_panel_principal()
+        Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+            formulario.bt_restaurarcopia.PerformClick()
+            formulario.bt_cancelar.PerformClick()
+            Assert.True(formulario.panel_copia.Visible And formulario.bt_salir.Visible)
+            Assert.False(formulario.Panel_restaurar.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Salir_cierra_con_Cancel()
+        Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+            formulario.bt_salir.PerformClick()
+            Assert.Equal(DialogResult.Cancel, formulario.DialogResult)
+            Assert.False(formulario.Visible)
+        End Using
+    End Sub
+End Class
