@@ -41,7 +41,8 @@ Namespace Global.BotonAyuda
 
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
-            Process.Start(WebAyuda)
+            ' Handed to xdg-open itself, as Mono's shell execute fails here.
+            Process.Start(New ProcessStartInfo("xdg-open", WebAyuda) With {.UseShellExecute = False})
         End Sub
     End Class
 End Namespace
