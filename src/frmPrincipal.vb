@@ -298,7 +298,7 @@ Public Class frmPrincipal
     Private Function ObtenerNombreUsuario(ByVal codigo_usuario As Integer) As String
         ' Returned when the employee code has no row.
         Dim retorno As String = "no hay usuario en aplicación"
-        Dim resultado As DataTableReader = conexion.ConsultaBD_DataTableReader("select con_nombre_empleado from LISSERVERPORT.lissettingbdnomina.dbo.Con_Empleados where con_codigo_empleado=" & codigo_usuario)
+        Dim resultado As DataTableReader = conexion.ConsultaBD_DataTableReader("select con_nombre_empleado, con_apellido_empleado from LISSERVERPORT.lissettingbdnomina.dbo.Con_Empleados where con_codigo_empleado=" & codigo_usuario)
         If resultado.Read Then
             retorno = resultado("con_nombre_empleado") & " " & resultado("con_apellido_empleado")
         End If
