@@ -2,10 +2,6 @@ Imports System.Reflection
 Imports CopiaSeguridad
 
 Public Class AnfitrionTests
-    Private Shared Function Abrir(ByVal cadena As String) As frmPrincipal
-        Return New frmPrincipal(New System.Data.OleDb.OleDbConnection(cadena), "D1", "P1", "640")
-    End Function
-
     <Fact>
     Public Sub Instance_construye_una_vez_con_la_conexion_del_anfitrion()
         Preparar(Nothing, "")
@@ -20,7 +16,7 @@ Public Class AnfitrionTests
     Public Sub El_usuario_de_la_ultima_sesion()
         Preparar(Nothing, "insert into ZALVOVEL_Persianas values ('D1P1', 7); insert into Con_Empleados values (7, 'Ana', 'Ruiz');")
         Dim usuario As FieldInfo = GetType(frmPrincipal).GetField("usuarioAplicacion", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Using formulario As frmPrincipal = Abrir("DATA SOURCE=APLICACION_1.mdb")
+        Using formulario As frmPrincipal = Anfitrion("DATA SOURCE=APLICACION_1.mdb")
             formulario.ObtenerUsuarioAplicacion()
             Assert.Equal("Ana Ruiz", usuario.GetValue(formulario))
 
@@ -46,10 +42,10 @@ Public Class AnfitrionTests
     Public Sub El_nombre_de_la_aplicacion()
         Preparar(Nothing, "")
         File.Copy("APLICACION_1.mdb", "Ventas.v2.mdb")
-        Using formulario As frmPrincipal = Abrir("DATA SOURCE=Ventas.v2.mdb")
+        Using formulario As frmPrincipal = Anfitrion("DATA SOURCE=Ventas.v2.mdb")
             Assert.Equal("VENTAS", formulario.obtenerNombreBD())
         End Using
-        Using formulario As frmPrincipal = Abrir("DATA SOURCE=Ventas.v2.mdb;Initial Catalog=Empresa1;Extended Properties=LissDelta")
+        Using formulario As frmPrincipal = Anfitrion("DATA SOURCE=Ventas.v2.mdb;Initial Catalog=Empresa1;Extended Properties=LissDelta")
             Assert.Equal("EMPRESA1", formulario.obtenerNombreBD())
         End Using
     End Sub

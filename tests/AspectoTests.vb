@@ -40,7 +40,7 @@ Public Class AspectoTests
             Assert.Equal("MAKE COPY", formulario.bt_hacercopia.Text)
             Assert.Equal("RESTAURAR COPIA", formulario.bt_restaurarcopia.Text)
         End Using
-        Using formulario As New frmPrincipal(New System.Data.OleDb.OleDbConnection("DATA SOURCE=APLICACION_1.mdb"), "D1", "P1", "640")
+        Using formulario As frmPrincipal = Anfitrion("DATA SOURCE=APLICACION_1.mdb")
             Assert.Equal("HACER COPIA", formulario.bt_hacercopia.Text)
         End Using
     End Sub

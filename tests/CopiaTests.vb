@@ -54,7 +54,7 @@ Public Class CopiaTests
 
         File.WriteAllText(traduccion, "")
         File.Copy("APLICACION_1.mdb", "OTRA.mdb")
-        Using formulario As New frmPrincipal(New System.Data.OleDb.OleDbConnection("DATA SOURCE=OTRA.mdb"), "D1", "P1", "640")
+        Using formulario As frmPrincipal = Anfitrion("DATA SOURCE=OTRA.mdb")
             HacerCopia(formulario)
         End Using
         Assert.Equal({"OTRA.mdb"}, Entradas())

@@ -11,6 +11,11 @@ Module Escenario
         Return carpeta
     End Function
 
+    ''' <summary>The form as a host program opens it, with a connection of its own, for the terminal D1 P1 in language 640.</summary>
+    Public Function Anfitrion(ByVal cadena As String) As CopiaSeguridad.frmPrincipal
+        Return New CopiaSeguridad.frmPrincipal(New System.Data.OleDb.OleDbConnection(cadena), "D1", "P1", "640")
+    End Function
+
     Public Function Esquema() As String
         Return File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "schema.sql"))
     End Function

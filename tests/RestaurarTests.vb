@@ -6,7 +6,7 @@ Public Class RestaurarTests
     End Sub
 
     Private Function Abrir(ByVal baseDeDatos As String) As frmPrincipal
-        Dim formulario As New frmPrincipal(New System.Data.OleDb.OleDbConnection("DATA SOURCE=" & baseDeDatos), "D1", "P1", "640")
+        Dim formulario As frmPrincipal = Anfitrion("DATA SOURCE=" & baseDeDatos)
         formulario.Show()
         Return formulario
     End Function
