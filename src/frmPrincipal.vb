@@ -244,11 +244,10 @@ Public Class frmPrincipal
         panel_copia.Visible = False
         fichero = "Localizar carpeta"
 
-        ' Restore only goes ahead when the running database is the archive in the startup folder,
-        ' named after the application plus ".zip". The comparison ignores case. In that case the
-        ' archive is opened with the shell's associated program and the form closes with OK;
-        ' otherwise the user is told to extract it there first.
-        If UCase(System.Windows.Forms.Application.StartupPath & "\" & aplicacion & ".zip") = UCase(Me.conexion_aplicacion.DataSource) Then
+        ' Restore only goes ahead when the archive, named after the application plus ".zip", is in
+        ' the startup folder. In that case the archive is opened with the shell's associated
+        ' program and the form closes with OK; otherwise the user is told to extract it there first.
+        If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\" & aplicacion & ".zip") Then
             If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Trad.mdb") Then
                 System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\" & aplicacion & ".zip")
             Else

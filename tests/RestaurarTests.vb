@@ -26,6 +26,24 @@ Public Class RestaurarTests
     End Sub
 
     <Fact>
+    Public Sub Aceptar_con_el_zip_en_la_carpeta_del_programa_lo_abre_y_cierra_con_OK()
+        ' Mono opens with the shell only a file that it can run, so the zip laid here is executable.
+        Dim zip As String = Application.StartupPath & "/APLICACION_1.zip"
+        File.WriteAllText(zip, "")
+        Process.Start("chmod", "+x " & zip).WaitForExit()
+        Try
+            Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+                Responder(formulario)
+                formulario.bt_restaurarcopia.PerformClick()
+                formulario.bt_aceptar.PerformClick()
+                Assert.Equal(DialogResult.OK, formulario.DialogResult)
+            End Using
+        Finally
+            File.Delete(zip)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Cancelar_vuelve_al_panel_principal()
         Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
             formulario.bt_restaurarcopia.PerformClick()
