@@ -185,24 +185,20 @@ Public Class frmPrincipal
     End Sub
     Private Sub Empaquetar(ByVal nombrearchivo As String)
         Dim zip = New ZipFile(nombrearchivo)
-        Dim e As ZipEntry
         ' An empty directory path stores each file at the archive root, so extracting into the
         ' application folder puts it beside the executable.
-        e = zip.AddFile(conexion_aplicacion.DataSource, "")
+        zip.AddFile(conexion_aplicacion.DataSource, "")
         ' For an application name not listed in obtenerFicheroTraduccion the name is empty, the
         ' path is just the folder, File.Exists is false and no translation file is added.
         If File.Exists(Application.StartupPath & "\" & obtenerFicheroTraduccion()) Then
-            Dim e2 As ZipEntry
-            e2 = zip.AddFile(Application.StartupPath & "\" & obtenerFicheroTraduccion(), "")
+            zip.AddFile(Application.StartupPath & "\" & obtenerFicheroTraduccion(), "")
         End If
         If File.Exists(Application.StartupPath & "\" & aplicacion & ".exe.config") Then
-            Dim e3 As ZipEntry
-            e3 = zip.AddFile(Application.StartupPath & "\" & aplicacion & ".exe.config", "")
+            zip.AddFile(Application.StartupPath & "\" & aplicacion & ".exe.config", "")
         End If
 
         zip.Save()
-        Dim valor As MsgBoxResult
-        valor = MsgBox("Copiar en un CD/DVD la copia de seguridad generada en su unidad USB y lanzar incidencia a informática con el mismo código ", MsgBoxStyle.Information, "ATENCION")
+        MsgBox("Copiar en un CD/DVD la copia de seguridad generada en su unidad USB y lanzar incidencia a informática con el mismo código ", MsgBoxStyle.Information, "ATENCION")
 
         ' The incident is only raised after zip.Save has returned, so a failed save records
         ' nothing. The employee is -1 when no last session was found.
@@ -210,7 +206,6 @@ Public Class frmPrincipal
 
     End Sub
     Private Function obtenerFicheroTraduccion() As String
-        Dim salida As String = ""
         Dim nombreFichero As String = ""
         Select Case aplicacion
             Case "APLICACION_1"
@@ -226,8 +221,7 @@ Public Class frmPrincipal
             Case "APLICACION_6"
                 nombreFichero = "Trad.mdb"
         End Select
-        salida = nombreFichero
-        Return salida
+        Return nombreFichero
     End Function
 
     Private Sub bt_restaurarcopia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_restaurarcopia.Click
@@ -251,14 +245,13 @@ Public Class frmPrincipal
             If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Trad.mdb") Then
                 System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\" & aplicacion & ".zip")
             Else
-                Dim p As Process = Process.Start(System.Windows.Forms.Application.StartupPath & "\" & aplicacion & ".zip")
+                Process.Start(System.Windows.Forms.Application.StartupPath & "\" & aplicacion & ".zip")
             End If
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
 
         Else
-            Dim valor As MsgBoxResult
-            valor = MsgBox("Extraiga el fichero zip de la copia de seguridad 'XXXX.zip' del USB en la carpeta de la aplicación. ", MsgBoxStyle.Information, "ATENCION")
+            MsgBox("Extraiga el fichero zip de la copia de seguridad 'XXXX.zip' del USB en la carpeta de la aplicación. ", MsgBoxStyle.Information, "ATENCION")
 
         End If
 
