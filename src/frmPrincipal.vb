@@ -260,7 +260,7 @@ Public Class frmPrincipal
         bt_salir.Visible = True
     End Sub
 
-    Private Sub bt_cancelar_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_cancelar.Click
+    Private Sub bt_cancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_cancelar.Click
         Panel_restaurar.Visible = False
         panel_copia.Visible = True
         bt_salir.Visible = True
