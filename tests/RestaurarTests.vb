@@ -5,15 +5,15 @@ Public Class RestaurarTests
         Preparar(Nothing, "")
     End Sub
 
-    Private Function Abrir(ByVal baseDeDatos As String) As frmPrincipal
-        Dim formulario As frmPrincipal = Anfitrion("DATA SOURCE=" & baseDeDatos)
+    Private Function Abrir() As frmPrincipal
+        Dim formulario As frmPrincipal = Anfitrion("DATA SOURCE=APLICACION_1.mdb")
         formulario.Show()
         Return formulario
     End Function
 
     <Fact>
-    Public Sub Aceptar_con_otra_base_pide_extraer_el_zip_y_vuelve()
-        Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+    Public Sub Aceptar_sin_el_zip_en_la_carpeta_del_programa_pide_extraerlo_y_vuelve()
+        Using formulario As frmPrincipal = Abrir()
             Dim vistos As List(Of String) = Responder(formulario)
             formulario.bt_restaurarcopia.PerformClick()
             Assert.False(formulario.panel_copia.Visible Or formulario.bt_salir.Visible)
@@ -32,7 +32,7 @@ Public Class RestaurarTests
         File.WriteAllText(zip, "")
         Process.Start("chmod", "+x " & zip).WaitForExit()
         Try
-            Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+            Using formulario As frmPrincipal = Abrir()
                 Responder(formulario)
                 formulario.bt_restaurarcopia.PerformClick()
                 formulario.bt_aceptar.PerformClick()
@@ -45,7 +45,7 @@ Public Class RestaurarTests
 
     <Fact>
     Public Sub Cancelar_vuelve_al_panel_principal()
-        Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+        Using formulario As frmPrincipal = Abrir()
             formulario.bt_restaurarcopia.PerformClick()
             formulario.bt_cancelar.PerformClick()
             Assert.True(formulario.panel_copia.Visible And formulario.bt_salir.Visible)
@@ -55,7 +55,7 @@ Public Class RestaurarTests
 
     <Fact>
     Public Sub Salir_cierra_con_Cancel()
-        Using formulario As frmPrincipal = Abrir("APLICACION_1.mdb")
+        Using formulario As frmPrincipal = Abrir()
             formulario.bt_salir.PerformClick()
             Assert.Equal(DialogResult.Cancel, formulario.DialogResult)
             Assert.False(formulario.Visible)
